@@ -17,7 +17,7 @@ Public Class fmMain
 
     'Entry point function defs
     Declare Sub CopyMemory Lib "kernel32" Alias "RtlMoveMemory" (ByRef Destination As UInteger, ByVal Source As UInteger, ByVal Length As Integer)
-    Private Declare Function initusbiic Lib "USBIICMS.dll" (ByVal pIRQCallBack As DIRQCallBack, ByVal pSlaveCallBack As DSlaveCallBack, ByRef IDString As String) As UInteger
+    Private Declare Function initusbiic Lib "USBIICMS.dll" (ByVal pIRQCallBack As DIRQCallBack, ByVal pSlaveCallBack As DSlaveCallBack, ByVal IDString As String) As UInteger
     Private Declare Function enumdevices Lib "USBIICMS.dll" () As Integer
     Private Declare Function getproductversion Lib "USBIICMS.dll" (ByVal Index As Integer) As String
     Private Declare Function getproductname Lib "USBIICMS.dll" (ByVal Index As Integer) As String
