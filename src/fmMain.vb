@@ -155,7 +155,7 @@ Public Class fmMain
             ' Assigning SelectedIndex inside its own handler raises this handler again whenever
             ' the value changes. That holds for this line and for the -1 below.
             CBDevices.SelectedIndex = currentdeviceindex()
-            slb1.Text = "DEVICE >>" + getserialnumber(0) + "<< OPENNED"
+            slb1.Text = "DEVICE >>" + getserialnumber(CBDevices.SelectedIndex) + "<< OPENNED"
         Else
             CBDevices.SelectedIndex = -1
             slb1.Text = geterrorstring(Ret)
