@@ -40,6 +40,8 @@ static device devices[MAX_DEVICES];
 static int current = -1, ready, reading;
 static irq_callback on_irq;
 static slave_callback on_slave;
+static uint8_t *slave_data;
+static uint16_t slave_size;
 
 #define NEED_OPEN device *d = current < 0 ? NULL : &devices[current]; if (!d) return ERR_NOT_OPEN
 
@@ -72,14 +74,24 @@ static uint8_t *low_buffer(void)
     return p == MAP_FAILED || (uintptr_t)p + BUF_SIZE > 0xFFFFFFFFu ? NULL : p;
 }
 
+static void *call_irq(void *unused) { on_irq(); return NULL; }
+static void *call_slave(void *unused) { on_slave((uint32_t)(uintptr_t)slave_data, slave_size); return NULL; }
+
+/* Each callback runs on a thread that ends with it: Mono keeps a thread that has run managed code
+ * as a foreground thread, and would wait for the reader at exit. */
+static void call_on_own_thread(void *(*call)(void *))
+{
+    pthread_t thread;
+    if (!pthread_create(&thread, NULL, call, NULL)) pthread_join(thread, NULL);
+}
+
 static void *read_events(void *path)
 {
     static char line[2 * BUF_SIZE + 64];
-    uint8_t *data = low_buffer();
     FILE *f = fopen(path, "r");
-    unsigned value, size;
+    unsigned value;
     int pos, len;
-    while (f && data) {
+    for (slave_data = low_buffer(); f && slave_data;) {
         if (!fgets(line, sizeof line, f)) {
             clearerr(f);
             usleep(20000);
@@ -91,12 +103,12 @@ static void *read_events(void *path)
             value = value != 0;
             int edge = value != d->irqlevel && d->now.irqmode == (value ? 2 : 1);
             d->irqlevel = value;
-            if (edge) on_irq();
+            if (edge) call_on_own_thread(call_irq);
         } else if (sscanf(line, "write %x %n", &value, &pos) == 1) {
-            for (size = 0; size < BUF_SIZE && sscanf(line + pos, "%2hhx%n", &data[size], &len) == 1; size++)
-                pos += len;
+            for (slave_size = 0; slave_size < BUF_SIZE; slave_size++, pos += len)
+                if (sscanf(line + pos, "%2hhx%n", &slave_data[slave_size], &len) != 1) break;
             if (d->now.mode == 2 && (value == (d->now.addr & 0xFEu) || (value == 0 && d->now.addr & 1)))
-                on_slave((uint32_t)(uintptr_t)data, size);
+                call_on_own_thread(call_slave);
         }
     }
     return NULL;
