@@ -43,7 +43,8 @@ static slave_callback on_slave;
 static uint8_t *slave_data;
 static uint16_t slave_size;
 
-#define NEED_OPEN device *d = current < 0 ? NULL : &devices[current]; if (!d) return ERR_NOT_OPEN
+static device *opened(void) { return current < 0 ? NULL : &devices[current]; }
+#define NEED_OPEN device *d = opened(); if (!d) return ERR_NOT_OPEN
 
 static int attached(void)
 {
@@ -97,7 +98,7 @@ static void *read_events(void *path)
             usleep(20000);
             continue;
         }
-        device *d = current < 0 ? NULL : &devices[current];
+        device *d = opened();
         if (!d) continue;
         if (sscanf(line, "irq %u", &value) == 1) {
             value = value != 0;
