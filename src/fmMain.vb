@@ -87,7 +87,7 @@ Public Class fmMain
     ''' Each byte prints as unpadded hex, so bytes 0x0A and 0x01 give "[0xA] [0x1] ".
     ''' </summary>
     Public Sub SlaveCallBack(ByVal pi2cdata As UInteger, ByVal wSize As UInt16)
-        Dim lpbyte As UInt16
+        Dim lpbyte As Long
         Dim str As String
         str = ""
         For lpbyte = 0 To wSize - 1
@@ -212,7 +212,8 @@ Public Class fmMain
     Private Sub BtnWrite_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnWrite.Click
         Dim aData(1024) As Byte
         Dim slvaddr, byLen As UInteger
-        Dim elem, lpint As UInteger
+        Dim elem As UInteger
+        Dim lpint As Long
         Dim sdata As String
         Dim ret As UInteger
         Dim wstaus As UInteger
@@ -403,7 +404,8 @@ Public Class fmMain
 
     Private Sub BtnWriteSlvBuf_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnWriteSlvBuf.Click
         Dim aData(2048) As Byte
-        Dim elem, lpint As UInteger
+        Dim elem As UInteger
+        Dim lpint As Long
         Dim sdata, snum As String
         Dim slen As UInteger
         Dim connected As Byte

@@ -90,6 +90,9 @@ Public Class FormTests
         Click(form.BtnRead)
         Assert.Contains("3 BYTE(s) READ: [A] [B] [C]", form.RTBox.Text)
         Assert.Equal("READ I2C: OK", Status())
+        form.EditWrite.Text = ""
+        Click(form.BtnWrite)
+        Assert.Contains("0 BYTE(s) WRITTEN", form.RTBox.Lines)
     End Sub
 
     <Fact>
@@ -145,6 +148,9 @@ Public Class FormTests
         Click(form.BtnWriteSlvBuf)
         Assert.Contains("10 BYTE(s) WRITTEN TO SLAVE_BUF", form.RTBox.Text)
         Assert.Contains("WITH EVENT", form.RTBox.Text)
+        form.EditSlvBuf.Text = ""
+        Click(form.BtnWriteSlvBuf)
+        Assert.Contains("0 BYTE(s) WRITTEN TO SLAVE_BUF", form.RTBox.Lines)
     End Sub
 
     <Fact>
@@ -231,6 +237,9 @@ Public Class FormTests
         BecomeSlaveAt50()
         Send("write 50 0A01FF")
         Assert.True(MemoShows("[0xA] [0x1] [0xFF] "))
+        Send("write 50", "write 50 07")
+        Assert.True(MemoShows("[0x7]"))
+        Assert.Equal({"[0xA] [0x1] [0xFF] ", "", "[0x7] "}, form.RTBox.Lines.Take(3))
     End Sub
 
     <Fact>
