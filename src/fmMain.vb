@@ -212,7 +212,6 @@ Public Class fmMain
     Private Sub BtnWrite_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnWrite.Click
         Dim aData(1024) As Byte
         Dim slvaddr, byLen As UInteger
-        Dim elem As UInteger
         Dim lpint As Long
         Dim sdata As String
         Dim ret As UInteger
@@ -241,7 +240,7 @@ Public Class fmMain
         Dim aData(1024) As Byte
         Dim slvaddr As Byte
         Dim byLen As UInteger
-        Dim elem, lpint As UInteger
+        Dim lpint As UInteger
         Dim ret, wstaus As UInteger
         Dim sdata As String
 
@@ -269,7 +268,7 @@ Public Class fmMain
 
     Private Sub BtnChkSlv_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnChkSlv.Click
         Dim slvaddr As Byte
-        Dim ret, lpint As UInteger
+        Dim ret As UInteger
         Dim connected As Byte
 
         slvaddr = CByte("&H" & EditSlvAddr.Text)
@@ -404,7 +403,6 @@ Public Class fmMain
 
     Private Sub BtnWriteSlvBuf_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnWriteSlvBuf.Click
         Dim aData(2048) As Byte
-        Dim elem As UInteger
         Dim lpint As Long
         Dim sdata, snum As String
         Dim slen As UInteger
@@ -486,7 +484,7 @@ Public Class fmMain
     Private Sub Button4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button4.Click
         Dim ret, wAddr, wLen As UInteger
         Dim elem As Long
-        Dim sdata, snum As String
+        Dim sdata As String
         Dim aData(1024) As Byte
 
         wAddr = CUInt("&H" & edwraddr.Text)
