@@ -215,7 +215,7 @@ Public Class fmMain
         Dim lpint As Long
         Dim sdata As String
         Dim ret As UInteger
-        Dim wstaus As UInteger
+        Dim wstatus As UInteger
 
         slvaddr = CUInt("&H" & EditSlvAddr.Text)
         sdata = EditWrite.Text
@@ -229,7 +229,7 @@ Public Class fmMain
 
         ' Only the first element is passed by reference, as the start of the buffer. aData holds
         ' 1025 bytes.
-        ret = writei2c(slvaddr, aData(0), byLen, wstaus, 1000)
+        ret = writei2c(slvaddr, aData(0), byLen, wstatus, 1000)
         If ret = 0 Then
             RTBox.AppendText(byLen.ToString + " BYTE(s) WRITTEN" & vbCrLf)
         End If
@@ -241,7 +241,7 @@ Public Class fmMain
         Dim slvaddr As Byte
         Dim byLen As UInteger
         Dim lpint As UInteger
-        Dim ret, wstaus As UInteger
+        Dim ret, wstatus As UInteger
         Dim sdata As String
 
         slvaddr = CByte("&H" & EditSlvAddr.Text)
@@ -252,7 +252,7 @@ Public Class fmMain
 
         ' byLen is passed by reference, and the count printed below is the value it holds after
         ' the call.
-        ret = readi2c(slvaddr, aData(0), byLen, wstaus, 1000)
+        ret = readi2c(slvaddr, aData(0), byLen, wstatus, 1000)
         If (ret = 0) Then
             RTBox.AppendText(byLen.ToString + " BYTE(s) READ: ")
             If (byLen > 0) Then
@@ -404,31 +404,31 @@ Public Class fmMain
     Private Sub BtnWriteSlvBuf_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnWriteSlvBuf.Click
         Dim aData(2048) As Byte
         Dim lpint As Long
-        Dim sdata, snum As String
+        Dim sdata, sevent As String
         Dim slen As UInteger
-        Dim connected As Byte
+        Dim ucEvent As Byte
         Dim ret As UInteger
 
         ' ucEvent is 1 when IntOut is checked and 0 otherwise.
-        connected = Convert.ToByte(CBIntOut.Checked)
+        ucEvent = Convert.ToByte(CBIntOut.Checked)
         sdata = EditSlvBuf.Text
         ' Same hex-pair format as BtnWrite_Click. aData holds 2049 bytes.
         slen = Len(sdata) / 2
-        snum = ""
-        Select Case connected
+        sevent = ""
+        Select Case ucEvent
             Case 0
-                snum = "WITHOUT EVENT"
+                sevent = "WITHOUT EVENT"
             Case 1
-                snum = "WITH EVENT"
+                sevent = "WITH EVENT"
         End Select
         For lpint = 0 To slen - 1
             aData(lpint) = CByte("&H" & sdata.Substring(0, 2))
             sdata = sdata.Remove(0, 2)
         Next lpint
-        ret = writei2cslavebuf(aData(0), slen, connected, 1000)
+        ret = writei2cslavebuf(aData(0), slen, ucEvent, 1000)
         If ret = 0 Then
             RTBox.AppendText(slen.ToString + " BYTE(s) WRITTEN TO SLAVE_BUF" & vbCrLf)
-            RTBox.AppendText(snum & vbCrLf)
+            RTBox.AppendText(sevent & vbCrLf)
         End If
         slb1.Text = "WRITE I2C: " & geterrorstring(ret)
     End Sub
@@ -437,17 +437,17 @@ Public Class fmMain
     ''' Only the return code of savesettings is shown; nothing on the form changes.
     ''' </summary>
     Private Sub btnSaveSettings_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSaveSettings.Click
-        Dim wStatus As UInteger
+        Dim ret As UInteger
 
-        wStatus = savesettings(1000)
-        slb1.Text = "SAVE SETTINGS...: " & geterrorstring(wStatus)
+        ret = savesettings(1000)
+        slb1.Text = "SAVE SETTINGS...: " & geterrorstring(ret)
     End Sub
 
     Private Sub btnResetSettings_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnResetSettings.Click
-        Dim wStatus As UInteger
+        Dim ret As UInteger
 
-        wStatus = resetsettings(1000)
-        slb1.Text = "RESET SETTINGS...: " & geterrorstring(wStatus)
+        ret = resetsettings(1000)
+        slb1.Text = "RESET SETTINGS...: " & geterrorstring(ret)
     End Sub
 
     'MEMORY
