@@ -129,7 +129,7 @@ Public Class fmMain
             ' The first converter is opened right after listing. On failure the list stays filled
             ' but nothing is selected.
             Ret = opendevicebyindex(0)
-            If Ret = 0 Then
+            If Ret = RET_OK Then
                 ' After Items.Clear the selection is -1, so setting it to 0 raises
                 ' CBDevices_SelectedIndexChanged, which opens index 0 a second time.
                 CBDevices.SelectedIndex = 0
@@ -151,7 +151,7 @@ Public Class fmMain
         Dim Ret As UInteger
 
         Ret = opendevicebyindex(CBDevices.SelectedIndex)
-        If Ret = 0 Then
+        If Ret = RET_OK Then
             ' Assigning SelectedIndex inside its own handler raises this handler again whenever
             ' the value changes. That holds for this line and for the -1 below.
             CBDevices.SelectedIndex = currentdeviceindex()
@@ -186,7 +186,7 @@ Public Class fmMain
         ' Mode and address are passed by reference, so the controls below are refreshed from the
         ' values they hold after the call.
         Ret = setmode(ucMode, ucSlvAddr, 1000)
-        If Ret = 0 Then
+        If Ret = RET_OK Then
             If Convert.ToBoolean(ucSlvAddr And 1) Then
                 lbi2cslvadr.Text = "0x" & Hex(ucSlvAddr And 254) & " + GC"
             Else
@@ -230,7 +230,7 @@ Public Class fmMain
         ' Only the first element is passed by reference, as the start of the buffer. aData holds
         ' 1025 bytes.
         ret = writei2c(slvaddr, aData(0), byLen, wstatus, 1000)
-        If ret = 0 Then
+        If ret = RET_OK Then
             RTBox.AppendText(byLen.ToString + " BYTE(s) WRITTEN" & vbCrLf)
         End If
         slb1.Text = "WRITE I2C: " & geterrorstring(ret)
@@ -253,7 +253,7 @@ Public Class fmMain
         ' byLen is passed by reference, and the count printed below is the value it holds after
         ' the call.
         ret = readi2c(slvaddr, aData(0), byLen, wstatus, 1000)
-        If (ret = 0) Then
+        If (ret = RET_OK) Then
             RTBox.AppendText(byLen.ToString + " BYTE(s) READ: ")
             If (byLen > 0) Then
                 sdata = ""
@@ -273,7 +273,7 @@ Public Class fmMain
 
         slvaddr = CByte("&H" & EditSlvAddr.Text)
         ret = chkslvaddr(slvaddr, connected, 1000)
-        If ret = 0 Then
+        If ret = RET_OK Then
             ' A return of 0 only means the check ran; connected tells OK (1) from BAD.
             If connected = 1 Then
                 LbChkSlv.Text = "OK"
@@ -296,7 +296,7 @@ Public Class fmMain
         ' The scan uses 5000 ms, five times the timeout of the other calls. numofdev comes back by
         ' reference, and addresses holds 129 bytes.
         ret = scani2c(addresses(0), numofdev, 5000)
-        If (ret = 0) Then
+        If (ret = RET_OK) Then
             If (numofdev > 0) Then
                 RTBox.AppendText(numofdev.ToString + " DEVICES(s) FOUND: ")
                 slvaddr = ""
@@ -319,7 +319,7 @@ Public Class fmMain
         freq = Convert.ToInt32(EditSCL.Text) * 1000
 
         ret = setscl(freq, 1000)
-        If (ret = 0) Then
+        If (ret = RET_OK) Then
             ' Rounds back to kHz for display, so 400000 shows as "400 kHz".
             Lbfreq.Text = (Math.Round(freq / 1000)).ToString + " kHz"
         Else
@@ -334,7 +334,7 @@ Public Class fmMain
 
         ' freq comes back in Hz; 99800, for example, shows as "100 kHz".
         ret = getscl(freq, 1000)
-        If (ret = 0) Then
+        If (ret = RET_OK) Then
             Lbfreq.Text = (Math.Round(freq / 1000)).ToString + " kHz"
         Else
             Lbfreq.Text = "--- kHz"
@@ -361,7 +361,7 @@ Public Class fmMain
         ' ucIRQ is passed by reference. The radios are set from its value after the call, and any
         ' value above 2 shows as Disabled.
         ret = resetirq(ucIRQ, 1000)
-        If ret = 0 Then
+        If ret = RET_OK Then
             Select Case ucIRQ
                 Case 0
                     RBirq0.Checked = True
@@ -385,7 +385,7 @@ Public Class fmMain
         ucslvaddr = ucslvaddr Or Convert.ToByte(CBSetAddrGC.Checked)
 
         ret = seti2cslvaddr(ucslvaddr, 1000)
-        If ret = 0 Then
+        If ret = RET_OK Then
             If Convert.ToBoolean(ucslvaddr And 1) Then
                 lbi2cslvadr.Text = "0x" & Hex(ucslvaddr And 254) & " + GC"
             Else
@@ -426,7 +426,7 @@ Public Class fmMain
             sdata = sdata.Remove(0, 2)
         Next lpint
         ret = writei2cslavebuf(aData(0), slen, ucEvent, 1000)
-        If ret = 0 Then
+        If ret = RET_OK Then
             RTBox.AppendText(slen.ToString + " BYTE(s) WRITTEN TO SLAVE_BUF" & vbCrLf)
             RTBox.AppendText(sevent & vbCrLf)
         End If
@@ -504,7 +504,7 @@ Public Class fmMain
 
         wAddr = CUInt("&H" & edrdaddr.Text)
         ret = memrd8bit(wAddr, ucByte, 1000)
-        If ret = 0 Then
+        If ret = RET_OK Then
             RTBox.AppendText("READ BYTE: 0x" & Hex(ucByte) & vbCrLf)
         End If
         slb1.Text = "MEM RD BYTE: " & geterrorstring(ret)
@@ -516,7 +516,7 @@ Public Class fmMain
 
         wAddr = CUInt("&H" & edrdaddr.Text)
         ret = memrd16bit(wAddr, wWord, 1000)
-        If ret = 0 Then
+        If ret = RET_OK Then
             RTBox.AppendText("READ WORD: 0x" & Hex(wWord) & vbCrLf)
         End If
         slb1.Text = "MEM RD WORD: " & geterrorstring(ret)
@@ -528,7 +528,7 @@ Public Class fmMain
 
         wAddr = CUInt("&H" & edrdaddr.Text)
         ret = memrd32bit(wAddr, dwWord, 1000)
-        If ret = 0 Then
+        If ret = RET_OK Then
             RTBox.AppendText("READ DWORD: 0x" & Hex(dwWord) & vbCrLf)
         End If
         slb1.Text = "MEM RD DWORD: " & geterrorstring(ret)
@@ -545,7 +545,7 @@ Public Class fmMain
         ' printed count is the value after the call.
         wLen = Convert.ToUInt32(nud1.Value())
         ret = memrdblock(wAddr, aData(0), wLen, 1000)
-        If ret = 0 Then
+        If ret = RET_OK Then
             RTBox.AppendText(wLen.ToString + " Byte(s) read: ")
             If wLen > 0 Then
                 sdata = ""
