@@ -312,7 +312,7 @@ Public Class fmMain
         slb1.Text = "SCAN I2C: " & geterrorstring(ret)
     End Sub
 
-    Private Sub BtnSetSCL_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnSetSCL.Click
+    Private Sub BtnSetSCL_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnSetSCL.Click
         Dim ret, freq As UInteger
 
         ' The box is in kHz and setscl takes Hz, so "100" becomes 100000.
